@@ -91,7 +91,7 @@ Public Class MainFm
         On Error Resume Next
 
         ' When no run is active the program closes without asking.
-        If Me.Button3.Enabled = True Or UCase(Trim(Me.FileCntFld.Text)) = "DONE" Then
+        If Me.Button3.Enabled = True Or UCase(Trim(Me.FileCntFld.Text)) = "COMPLETE" Then
             GoTo AppClose
         End If
 
@@ -345,7 +345,7 @@ AppClose:
 
         On Error Resume Next
 
-        If Me.Button3.Enabled = True Or UCase(Trim(Me.FileCntFld.Text)) = "DONE" Then  'Program not yet running so can not really stop it
+        If Me.Button3.Enabled = True Or UCase(Trim(Me.FileCntFld.Text)) = "COMPLETE" Then  'Program not yet running so can not really stop it
             Me.Button2.Visible = False
             Exit Sub
         End If
