@@ -24,7 +24,7 @@ Public Class MainFmTests
         Return Directory.GetFiles(WipeFolder, "TempClean*.rnd")
     End Function
 
-    ' Types an entry of the given free size for the chosen drive and clicks Run.
+    ' Sets the drive entry to the given free size and clicks Run.
     Private Sub RunOn(megabytes As Long)
         Ctl("ComboBox1").Text = WipeFolder.Substring(0, 1) & "         " & (megabytes * Mb)
         CType(Ctl("Button3"), Button).PerformClick()
@@ -85,7 +85,7 @@ Public Class MainFmTests
         Dim written As New Concurrent.ConcurrentBag(Of String)
         Dim seed As Byte() = Nothing
         Dim sampler As New Timer With {.Interval = 1}
-        AddHandler sampler.Tick, Sub() If seed Is Nothing Then seed = File.ReadAllBytes(WipeFolder & "TempClean1.rnd")
+        AddHandler sampler.Tick, Sub() If seed Is Nothing AndAlso WipeFiles().Any() Then seed = File.ReadAllBytes(WipeFolder & "TempClean1.rnd")
         Using watcher As New FileSystemWatcher(WipeFolder, "TempClean*.rnd") With {.EnableRaisingEvents = True}
             AddHandler watcher.Created, Sub(s, e) written.Add(e.Name)
             sampler.Start()
