@@ -58,6 +58,8 @@ Public Class MainFmTests
                     Next
                 Next
             End Sub
+        ' A tick that finds no wipe folder would end in an error, so the folder is there first.
+        Directory.CreateDirectory(WipeFolder)
         stopper.Start()
         RunOn(megabytes)
         stopper.Stop()
