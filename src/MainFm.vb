@@ -207,6 +207,7 @@ AppClose:
         Dim WorkValKm As Long = 0
         Dim FullFileName As String = ""
         Dim CopyFileName As String = ""
+        Dim SeedFailed As Boolean = False
 
         Dim OutRec As New OutRec
 
@@ -286,6 +287,13 @@ AppClose:
 
         FileClose(1)
 
+        ' A seed file that could not be written leaves nothing to copy, so the loop ends at once
+        ' and the run reports that it failed.
+        If Err.Number <> 0 Then
+            SeedFailed = True
+            StopSw = 1
+        End If
+
         WorkValKm = 1
 
         ' The seed file counts as file 1, so copies 2 through FreeMbs bring the total to FreeMbs
@@ -333,7 +341,13 @@ AppClose:
         StopDateFld.Visible = True
         Me.Label4.Visible = True
         Me.Button2.Visible = False
-        Me.FileCntFld.Text = "Complete"
+        If SeedFailed Then
+            ' Nothing was written, so Run stays open for another try.
+            Me.FileCntFld.Text = "Failed"
+            Me.Button3.Enabled = True
+        Else
+            Me.FileCntFld.Text = "Complete"
+        End If
         Me.ComboBox1.Enabled = True
 
         System.Windows.Forms.Application.DoEvents()

@@ -79,8 +79,16 @@ Public Class MainFmTests
 
     <Fact>
     Public Sub RunWritesOneWipeFilePerFreeMegabyteThenDeletesThemAll()
-        ' The first run finds no Temp folder and creates it.
+        ' A file named Temp keeps the folder from being made, so nothing is written and the run
+        ' says it failed.
         If Directory.Exists(WipeFolder) Then Directory.Delete(WipeFolder)
+        File.WriteAllText(WipeFolder.TrimEnd("/"c), "")
+        RunOn(1)
+        File.Delete(WipeFolder.TrimEnd("/"c))
+        Assert.Equal("Failed", Ctl("FileCntFld").Text)
+        Assert.True(Ctl("Button3").Enabled)
+
+        ' The first run finds no Temp folder and creates it.
         RunOn(1)
         Assert.True(Directory.Exists(WipeFolder))
 
