@@ -13,7 +13,7 @@ Public Class MainFm
     Private FPath As String = ""
     Private StopSw As Integer = 0
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub MainFm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ProgressBar1.Visible = False
         Label3.Visible = False
