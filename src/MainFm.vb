@@ -25,7 +25,7 @@ Public Class MainFm
 
         GetDrivesAndFreeSpace()
 
-        BuildRandonBlocksRtn()
+        BuildRandomBlocksRtn()
 
         Me.TopMost = True
 
@@ -120,7 +120,7 @@ AppClose:
     ''' <summary>
     ''' Builds four 1024-character blocks that Button3_Click mixes into each record.
     ''' </summary>
-    Private Sub BuildRandonBlocksRtn()
+    Private Sub BuildRandomBlocksRtn()
         Dim I As Integer
         Dim RndNum As Integer
 
