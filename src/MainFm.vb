@@ -204,7 +204,7 @@ AppClose:
         Dim J As Long = 0
         Dim K As Long = 0
         Dim FreeMbs As Long = 0
-        Dim WorkValKm As Long = 0
+        Dim FileNum As Long = 0
         Dim FullFileName As String = ""
         Dim CopyFileName As String = ""
         Dim SeedFailed As Boolean = False
@@ -254,7 +254,7 @@ AppClose:
         TotalFileCnt = FreeMbs
 
         Me.FileCntFld.Text = Trim(Str(FreeMbs))
-        ' WorkValKm reaches at most FreeMbs, so the value stays inside this maximum.
+        ' FileNum reaches at most FreeMbs, so the value stays inside this maximum.
         Me.ProgressBar1.Maximum = FreeMbs + 1
         Me.ProgressBar1.Value = 0
         Me.ProgressBar1.Visible = True
@@ -294,7 +294,7 @@ AppClose:
             StopSw = 1
         End If
 
-        WorkValKm = 1
+        FileNum = 1
 
         ' The seed file counts as file 1, so copies 2 through FreeMbs bring the total to FreeMbs
         ' files.
@@ -310,7 +310,7 @@ AppClose:
                 J = FreeMbs
             Else
 
-                WorkValKm = WorkValKm + 1
+                FileNum = FileNum + 1
 
                 TotalFileCnt = TotalFileCnt - 1
                 FileCntUpdtSCtr = FileCntUpdtSCtr + 1
@@ -321,11 +321,11 @@ AppClose:
                     FileCntUpdtSCtr = 0
                 End If
 
-                If Me.ProgressBar1.Value < WorkValKm Then
-                    Me.ProgressBar1.Value = WorkValKm
+                If Me.ProgressBar1.Value < FileNum Then
+                    Me.ProgressBar1.Value = FileNum
                 End If
 
-                CopyFileName = FPath & "TempClean" & Trim(Str(WorkValKm)) & ".rnd"
+                CopyFileName = FPath & "TempClean" & Trim(Str(FileNum)) & ".rnd"
                 FileCopy(FullFileName, CopyFileName)
 
             End If
