@@ -198,7 +198,7 @@ AppClose:
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
 
-        Dim FName As String = ""
+        Dim DriveEntry As String = ""
         Dim FSpace As String = ""
         Dim i As Long = 0
         Dim J As Long = 0
@@ -220,12 +220,12 @@ AppClose:
         On Error Resume Next
 
 
-        FName = ComboBox1.Text
-        DriveLtr = Mid(FName, 1, 1)
-        i = InStr(FName, " ")
+        DriveEntry = ComboBox1.Text
+        DriveLtr = Mid(DriveEntry, 1, 1)
+        i = InStr(DriveEntry, " ")
         ' Entries hold the drive name, then spaces, then the free byte count, so the text after
         ' the first space is the size.
-        FSpace = Trim(Mid(FName, i, Len(FName) - i + 1))
+        FSpace = Trim(Mid(DriveEntry, i, Len(DriveEntry) - i + 1))
         FreeBytes = Val(FSpace)
 
 
