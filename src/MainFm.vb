@@ -86,8 +86,6 @@ Public Class MainFm
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         'Quit Program
-        Dim TMsg As String
-
         On Error Resume Next
 
         ' When no run is active the program closes without asking.
@@ -101,9 +99,7 @@ Public Class MainFm
 
         System.Windows.Forms.Application.DoEvents()
 
-        TMsg = MsgBox("Warning: Are you sure you wish to Exit Program?", MsgBoxStyle.YesNo, "Exit Program?") ' Create message.
-
-        If Val(TMsg) <> vbYes Then
+        If MsgBox("Warning: Are you sure you wish to Exit Program?", MsgBoxStyle.YesNo, "Exit Program?") <> vbYes Then
             Exit Sub
         End If
 
@@ -355,8 +351,6 @@ AppClose:
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
-        Dim TMsg As String
-
         On Error Resume Next
 
         If Me.Button3.Enabled = True Or UCase(Trim(Me.FileCntFld.Text)) = "COMPLETE" Then  'Program not yet running so can not really stop it
@@ -371,9 +365,7 @@ AppClose:
 
         System.Windows.Forms.Application.DoEvents()
 
-        TMsg = MsgBox("Warning: Are you sure you wish to STOP Processing?", MsgBoxStyle.YesNo, "Stop Processing?") ' Create message.
-
-        If Val(TMsg) <> vbYes Then
+        If MsgBox("Warning: Are you sure you wish to STOP Processing?", MsgBoxStyle.YesNo, "Stop Processing?") <> vbYes Then
             Exit Sub
         End If
 
