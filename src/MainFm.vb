@@ -45,7 +45,7 @@ Public Class MainFm
 
         For I = 1 To DvArr.Length
 
-            DList = (DvArr(I - 1)).ToString & DvArr(I - 1)
+            DList = DvArr(I - 1) & DvArr(I - 1)
             ComboBox1.Items.Add(DList)
 
         Next I
@@ -69,7 +69,7 @@ Public Class MainFm
 
                 ' Button3_Click takes the first character as the drive letter and the text after
                 ' the first space as the byte count, so this layout must stay.
-                DList = (dr.Name.ToString & "         " & dr.AvailableFreeSpace.ToString)
+                DList = dr.Name & "         " & dr.AvailableFreeSpace.ToString
 
                 ' The first ready drive becomes the default choice.
                 If ComboBox1.Text = "" Then
